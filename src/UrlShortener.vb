@@ -1,0 +1,180 @@
+Imports System
+Imports System.Threading
+Imports System.Net
+Imports System.Text
+Imports System.Convert
+Imports System.IO
+
+Public Class UrlShortener
+    Public Function ShortenWithGooGl(ByVal FULLURL As String) As String
+        ' FULLURL is sent as is, so an & in it splits the form data.
+        Dim json As String = Posting("http://goo.gl/api/shorten", "url=" & FULLURL)
+        If Left(json, 3) = "err" Then
+            Return json
+        End If
+
+        Return DECODE(json, "short_url")
+    End Function
+
+    Public Function ShortenWithDwz(ByVal FULLURL As String) As String
+        Dim json As String = Posting("http://dwz.cn/create.php", "url=" & FULLURL)
+        If Left(json, 3) = "err" Then
+            Return json
+        End If
+        If 0 = CInt(DECODE(json, "status")) Then
+            Return DECODE(json, "tinyurl")
+        Else
+            Return DECODE(DECODE(json, "err_msg"))
+        End If
+
+    End Function
+    Public Function ExpandDwzUrl(ByVal TINYURL As String) As String
+        Dim json As String = Posting("http://dwz.cn/query.php", "tinyurl=" & TINYURL)
+        If Left(json, 3) = "err" Then
+            Return json
+        End If
+        If 0 = CInt(DECODE(json, "status")) Then
+            Return DECODE(json, "longurl")
+        Else
+            Return DECODE(DECODE(json, "err_msg"))
+        End If
+    End Function
+
+
+    Public Function ShortenWithS8Hk(ByVal FULLURL As String) As String
+        Dim json As String = GET1("http://s8.hk/api/s?u=" & FULLURL)
+        Return json
+    End Function
+    Public Function ExpandWithS8Hk(ByVal TINYURL As String) As String
+        Dim json As String = GET1("http://s8.hk/api/e?u=" & TINYURL)
+        Return json
+    End Function
+
+    Public Function ShortenWithIsGd(ByVal FULLURL As String) As String
+        Dim html As String = Posting("http://is.gd/create.php", "url=" & FULLURL)
+        ' Fixed offsets from the marker text tie this to the exact is.gd page markup.
+        html = html.Remove(0, html.IndexOf("Your shortened URL is:") + 82)
+        html = html.Remove(html.IndexOf("onselect") - 2)
+        Return html
+    End Function
+
+    Public Function ShortenWithTinyUrl(ByVal FULLURL As String) As String
+        Dim html As String = GET1("http://tinyurl.com/api-create.php?url=" & FULLURL)
+
+        Return html
+    End Function
+
+    Public Function ShortenWithXua(ByVal FULLURL As String) As String
+        Dim html As String = GET1("http://xua.me/index.php?url=" & FULLURL)
+        ' The +60 offset depends on the exact xua.me markup after the TEXTAREA tag.
+        html = html.Remove(0, html.IndexOf("<TEXTAREA") + 60)
+        html = html.Remove(html.IndexOf("</"))
+        Return html
+    End Function
+
+
+    Private Function Posting(ByVal POSTURL As String, ByVal PostData As String) As String '使用UTF-8编码
+
+        Try
+            Dim httpreq As HttpWebRequest
+            Dim httpresp As HttpWebResponse
+            Dim httpstream As Stream
+            Dim encode As Encoding = Encoding.UTF8
+            Dim html As String
+            httpreq = WebRequest.Create(POSTURL)
+            httpreq.KeepAlive = True
+            ' 30000 ms is a 30-second timeout.
+            httpreq.Timeout = 30000
+            httpreq.Method = "POST"
+            httpreq.ContentType = "application/x-www-form-urlencoded"
+            Dim pdata As String = StrConv(PostData, vbNarrow)
+            Dim bytebig() As Byte = New System.Text.ASCIIEncoding().GetBytes(PostData)
+            httpreq.ContentLength = PostData.Length
+            Application.DoEvents()
+            Dim postStream As Stream = httpreq.GetRequestStream()
+            Application.DoEvents()
+            postStream.Write(bytebig, 0, bytebig.Length)
+            postStream.Close()
+            httpresp = httpreq.GetResponse()
+            httpstream = httpresp.GetResponseStream()
+
+
+            Dim reader As StreamReader = New StreamReader(httpstream, encode)
+            html = reader.ReadToEnd()
+            reader.Close()
+            httpstream.Close()
+            httpresp.Close()
+            httpreq.Abort()
+            Return html
+        Catch ex As Exception
+            ' The "err" prefix is what callers test with Left(json, 3).
+            Return "err" & ex.ToString
+        Finally
+            MyBase.Finalize()
+        End Try
+    End Function
+
+    Private Function GET1(ByVal GET1URL As String) As String ' GET1(URL+Data地址)
+        Dim html As String
+        Try
+            Dim httpreq As HttpWebRequest
+            Dim httpresp As HttpWebResponse
+            Dim httpstream As Stream
+            Dim encode As Encoding = Encoding.UTF8
+            httpreq = WebRequest.Create(GET1URL)
+            httpreq.KeepAlive = True
+            httpreq.Timeout = 30000
+            httpreq.Method = "GET"
+            httpreq.ContentType = "application/x-www-form-urlencoded"
+            httpresp = httpreq.GetResponse()
+            httpstream = httpresp.GetResponseStream()
+            Dim reader As StreamReader = New StreamReader(httpstream, encode)
+            html = reader.ReadToEnd()
+            reader.Close()
+            httpstream.Close()
+            httpresp.Close()
+        Catch ex As Exception
+            html = ex.ToString
+        End Try
+        Return html
+    End Function
+
+    Private Function DECODE(ByVal json As String, ByVal KEYVALUE As String) As String '格式化JSON里面的需要的KEY的值
+        Dim tmptext, ctext As String
+        tmptext = json.Replace("\", "")
+        tmptext = tmptext.Replace(Chr(34), "")
+        tmptext = tmptext.Remove(0, tmptext.IndexOf(KEYVALUE) + KEYVALUE.Length + 1)
+        Try
+            ' If there is no comma, IndexOf gives -1 and Remove throws; the empty Catch keeps the
+            ' text as it is.
+            tmptext = tmptext.Remove(tmptext.IndexOf(","))
+        Catch ex As Exception
+
+        End Try
+        Try
+            tmptext = tmptext.Remove(tmptext.IndexOf("}"))
+        Catch ex As Exception
+
+        End Try
+        Return tmptext
+    End Function
+
+    Private Function DECODE(ByVal TEXT As String) As String 'JSON字符编码解码
+        Dim utmp, U, TextCode As String
+        Dim U1 As Int64
+        U = TEXT
+        ' The first DECODE has already removed the backslashes, so the input looks like
+        ' u0041u0042. Each piece after a "u" is read as hex, giving "AB". The empty piece before
+        ' the first "u" is skipped.
+        Dim TT() As String = Split(U, "u")
+        TextCode = Nothing
+        For U1 = 0 To UBound(TT)
+            If Len(TT(U1)) <> 0 Then
+                utmp = "&H" & TT(U1)
+                TextCode = TextCode & ChrW(Val(utmp))
+            End If
+        Next
+        DECODE = StrConv(TextCode, vbNarrow)
+    End Function
+
+End Class
