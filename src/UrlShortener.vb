@@ -7,8 +7,7 @@ Imports System.IO
 
 Public Class UrlShortener
     Public Function ShortenWithGooGl(ByVal FULLURL As String) As String
-        ' FULLURL is sent as is, so an & in it splits the form data.
-        Dim json As String = Posting("http://goo.gl/api/shorten", "url=" & FULLURL)
+        Dim json As String = Posting("http://goo.gl/api/shorten", "url=" & Uri.EscapeDataString(FULLURL))
         If Left(json, 3) = "err" Then
             Return json
         End If
@@ -17,7 +16,7 @@ Public Class UrlShortener
     End Function
 
     Public Function ShortenWithDwz(ByVal FULLURL As String) As String
-        Dim json As String = Posting("http://dwz.cn/create.php", "url=" & FULLURL)
+        Dim json As String = Posting("http://dwz.cn/create.php", "url=" & Uri.EscapeDataString(FULLURL))
         If Left(json, 3) = "err" Then
             Return json
         End If
@@ -42,7 +41,7 @@ Public Class UrlShortener
 
 
     Public Function ShortenWithS8Hk(ByVal FULLURL As String) As String
-        Dim json As String = GET1("http://s8.hk/api/s?u=" & FULLURL)
+        Dim json As String = GET1("http://s8.hk/api/s?u=" & Uri.EscapeDataString(FULLURL))
         Return json
     End Function
     Public Function ExpandWithS8Hk(ByVal TINYURL As String) As String
@@ -51,7 +50,7 @@ Public Class UrlShortener
     End Function
 
     Public Function ShortenWithIsGd(ByVal FULLURL As String) As String
-        Dim html As String = Posting("http://is.gd/create.php", "url=" & FULLURL)
+        Dim html As String = Posting("http://is.gd/create.php", "url=" & Uri.EscapeDataString(FULLURL))
         ' Fixed offsets from the marker text tie this to the exact is.gd page markup.
         html = html.Remove(0, html.IndexOf("Your shortened URL is:") + 82)
         html = html.Remove(html.IndexOf("onselect") - 2)
@@ -59,13 +58,13 @@ Public Class UrlShortener
     End Function
 
     Public Function ShortenWithTinyUrl(ByVal FULLURL As String) As String
-        Dim html As String = GET1("http://tinyurl.com/api-create.php?url=" & FULLURL)
+        Dim html As String = GET1("http://tinyurl.com/api-create.php?url=" & Uri.EscapeDataString(FULLURL))
 
         Return html
     End Function
 
     Public Function ShortenWithXua(ByVal FULLURL As String) As String
-        Dim html As String = GET1("http://xua.me/index.php?url=" & FULLURL)
+        Dim html As String = GET1("http://xua.me/index.php?url=" & Uri.EscapeDataString(FULLURL))
         ' The +60 offset depends on the exact xua.me markup after the TEXTAREA tag.
         html = html.Remove(0, html.IndexOf("<TEXTAREA") + 60)
         html = html.Remove(html.IndexOf("</"))
