@@ -12,9 +12,10 @@ Public Class ServiceStub
     End Sub
 
     Public Shared Sub Main(ByVal args() As String)
-        Dim stub As New ServiceStub(If(args.Length > 0, CInt(args(0)), 8787))
+        Dim port As Integer = If(args.Length > 0, CInt(args(0)), 8787)
+        Dim stub As New ServiceStub(port)
         stub.Start()
-        Console.WriteLine("Services stand-in listening on port " & If(args.Length > 0, args(0), "8787"))
+        Console.WriteLine("Services stand-in listening on port " & port)
         Thread.Sleep(Timeout.Infinite)
     End Sub
 
@@ -89,7 +90,8 @@ Public Class ServiceStub
             Case "s8.hk/api/s"
                 Return Shorten(host, fields("u"))
             Case "s8.hk/api/e"
-                If Expand(fields("u")) IsNot Nothing Then Return Expand(fields("u"))
+                Dim longUrl As String = Expand(fields("u"))
+                If longUrl IsNot Nothing Then Return longUrl
         End Select
         response.StatusCode = 404
         Return "Not Found"

@@ -11,7 +11,7 @@ Public Class FormTests
         Return form
     End Function
 
-    ''' <summary>Raises a control's event the way a user's action does, through its On... method.</summary>
+    ''' <summary>Calls a protected member as the framework does: for a control, the On... method through which a user's action raises its event.</summary>
     Friend Shared Sub Invoke(ByVal target As Object, ByVal method As String, ByVal ParamArray args() As Object)
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Sub
