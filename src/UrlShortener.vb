@@ -51,7 +51,11 @@ Public Class UrlShortener
 
     Public Function ShortenWithIsGd(ByVal FULLURL As String) As String
         Dim html As String = Posting("http://is.gd/create.php", "url=" & Uri.EscapeDataString(FULLURL))
-        ' Fixed offsets from the marker text tie this to the exact is.gd page markup.
+        ' Fixed offsets from the marker text tie this to the exact is.gd page markup. Without the
+        ' marker (an "err" text from Posting, or another page) the answer is returned as it is.
+        If html.IndexOf("Your shortened URL is:") < 0 Then
+            Return html
+        End If
         html = html.Remove(0, html.IndexOf("Your shortened URL is:") + 82)
         html = html.Remove(html.IndexOf("onselect") - 2)
         Return html
@@ -65,7 +69,11 @@ Public Class UrlShortener
 
     Public Function ShortenWithXua(ByVal FULLURL As String) As String
         Dim html As String = GET1("http://xua.me/index.php?url=" & Uri.EscapeDataString(FULLURL))
-        ' The +60 offset depends on the exact xua.me markup after the TEXTAREA tag.
+        ' The +60 offset depends on the exact xua.me markup after the TEXTAREA tag. Without the
+        ' tag (an "err" text from GET1, or another page) the answer is returned as it is.
+        If html.IndexOf("<TEXTAREA") < 0 Then
+            Return html
+        End If
         html = html.Remove(0, html.IndexOf("<TEXTAREA") + 60)
         html = html.Remove(html.IndexOf("</"))
         Return html
@@ -87,8 +95,8 @@ Public Class UrlShortener
             httpreq.Method = "POST"
             httpreq.ContentType = "application/x-www-form-urlencoded"
             Dim pdata As String = StrConv(PostData, vbNarrow)
-            Dim bytebig() As Byte = New System.Text.ASCIIEncoding().GetBytes(PostData)
-            httpreq.ContentLength = PostData.Length
+            Dim bytebig() As Byte = encode.GetBytes(PostData)
+            httpreq.ContentLength = bytebig.Length
             Application.DoEvents()
             Dim postStream As Stream = httpreq.GetRequestStream()
             Application.DoEvents()
@@ -133,7 +141,8 @@ Public Class UrlShortener
             httpstream.Close()
             httpresp.Close()
         Catch ex As Exception
-            html = ex.ToString
+            ' The same "err" prefix as Posting's, so a failure is told from a service's answer.
+            html = "err" & ex.ToString
         End Try
         Return html
     End Function
@@ -142,6 +151,10 @@ Public Class UrlShortener
         Dim tmptext, ctext As String
         tmptext = json.Replace("\", "")
         tmptext = tmptext.Replace(Chr(34), "")
+        ' A reply without the key (e.g. a service's error reply) is returned as it is.
+        If tmptext.IndexOf(KEYVALUE) < 0 Then
+            Return json
+        End If
         tmptext = tmptext.Remove(0, tmptext.IndexOf(KEYVALUE) + KEYVALUE.Length + 1)
         Try
             ' If there is no comma, IndexOf gives -1 and Remove throws; the empty Catch keeps the
@@ -163,14 +176,15 @@ Public Class UrlShortener
         Dim U1 As Int64
         U = TEXT
         ' The first DECODE has already removed the backslashes, so the input looks like
-        ' u0041u0042. Each piece after a "u" is read as hex, giving "AB". The empty piece before
-        ' the first "u" is skipped.
+        ' u0041u0042. The four hex digits after each "u" are read as one character, giving "AB",
+        ' and what follows them in the piece is kept as it is. The empty piece before the first
+        ' "u" is skipped.
         Dim TT() As String = Split(U, "u")
         TextCode = Nothing
         For U1 = 0 To UBound(TT)
             If Len(TT(U1)) <> 0 Then
-                utmp = "&H" & TT(U1)
-                TextCode = TextCode & ChrW(Val(utmp))
+                utmp = "&H" & Left(TT(U1), 4)
+                TextCode = TextCode & ChrW(Val(utmp)) & Mid(TT(U1), 5)
             End If
         Next
         DECODE = StrConv(TextCode, vbNarrow)
