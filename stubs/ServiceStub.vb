@@ -72,6 +72,7 @@ Public Class ServiceStub
         End If
         Select Case host & request.Url.AbsolutePath
             Case "goo.gl/api/shorten"
+                If Not Uri.IsWellFormedUriString(fields("url"), UriKind.Absolute) Then Return "{""error_message"":""Invalid URL""}"
                 Return "{""kind"":""urlshortener#url"",""short_url"":""" & Shorten(host, fields("url")) & """}"
             Case "is.gd/create.php"
                 Return "<p><b>Your shortened URL is:</b></p><p><input type=""text"" size=""30"" readonly=""1"" value=""" &

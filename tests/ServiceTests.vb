@@ -64,22 +64,26 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub DwzRefusalsShowItsDecodedMessage()
+    Public Sub RefusalsShowTheServicesMessage()
         Using form As MainForm = FormTests.StartForm()
             form.OriginalUrlBox.Text = "http://dwz.cn/nosuchcode"
             form.RestoreButton.PerformClick()
             Assert.Equal("短网址不存在", form.OriginalUrlBox.Text)
             Shorten(form, "not an address", form.BaiduCheckBox)
             Assert.Equal("网址格式不正确", form.BaiduUrlBox.Text)
+            Shorten(form, "not an address", form.GoogleCheckBox)
+            Assert.Equal("{""error_message"":""Invalid URL""}", form.tb_google.Text)
         End Using
     End Sub
 
     <Fact>
-    Public Sub AServiceThatDoesNotAnswerLeavesTheErrorInItsBox()
+    Public Sub ServicesThatDoNotAnswerLeaveTheErrorInTheirBoxes()
         Using form As MainForm = FormTests.StartForm()
             stub.Stop()
-            Shorten(form, LongUrl, form.GoogleCheckBox)
-            Assert.StartsWith("errSystem.Net.WebException", form.tb_google.Text)
+            form.OriginalUrlBox.Text = LongUrl
+            form.ShortenButton.PerformClick()
+            Assert.All({form.tb_google, form.tb_isgd, form.tb_tinyurl, form.BaiduUrlBox, form.S8UrlBox, form.XuameUrlBox},
+                       Sub(box) Assert.StartsWith("errSystem.Net.WebException", box.Text))
         End Using
     End Sub
 End Class
