@@ -14,13 +14,12 @@ Public Class ServiceTests
         stub.Stop()
     End Sub
 
-    Private Shared Function Shorten(ByVal form As MainForm, ByVal url As String, ByVal service As CheckBox) As String
+    Private Shared Sub Shorten(ByVal form As MainForm, ByVal url As String, ByVal service As CheckBox)
         form.UncheckAllButton.PerformClick()
         service.Checked = True
         form.OriginalUrlBox.Text = url
         form.ShortenButton.PerformClick()
-        Return form.OriginalUrlBox.Text
-    End Function
+    End Sub
 
     <Fact>
     Public Sub ShortenFillsEachCheckedBoxWithAShortUrlOfTheWholeAddress()
