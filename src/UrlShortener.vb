@@ -12,7 +12,7 @@ Public Class UrlShortener
             Return json
         End If
 
-        Return DECODE(json, "short_url")
+        Return GetJsonValue(json, "short_url")
     End Function
 
     Public Function ShortenWithDwz(ByVal FULLURL As String) As String
@@ -20,10 +20,10 @@ Public Class UrlShortener
         If Left(json, 3) = "err" Then
             Return json
         End If
-        If 0 = CInt(DECODE(json, "status")) Then
-            Return DECODE(json, "tinyurl")
+        If 0 = CInt(GetJsonValue(json, "status")) Then
+            Return GetJsonValue(json, "tinyurl")
         Else
-            Return DECODE(DECODE(json, "err_msg"))
+            Return DecodeUnicodeEscapes(GetJsonValue(json, "err_msg"))
         End If
 
     End Function
@@ -32,21 +32,19 @@ Public Class UrlShortener
         If Left(json, 3) = "err" Then
             Return json
         End If
-        If 0 = CInt(DECODE(json, "status")) Then
-            Return DECODE(json, "longurl")
+        If 0 = CInt(GetJsonValue(json, "status")) Then
+            Return GetJsonValue(json, "longurl")
         Else
-            Return DECODE(DECODE(json, "err_msg"))
+            Return DecodeUnicodeEscapes(GetJsonValue(json, "err_msg"))
         End If
     End Function
 
 
     Public Function ShortenWithS8Hk(ByVal FULLURL As String) As String
-        Dim json As String = GET1("http://s8.hk/api/s?u=" & Uri.EscapeDataString(FULLURL))
-        Return json
+        Return HttpGet("http://s8.hk/api/s?u=" & Uri.EscapeDataString(FULLURL))
     End Function
     Public Function ExpandWithS8Hk(ByVal TINYURL As String) As String
-        Dim json As String = GET1("http://s8.hk/api/e?u=" & TINYURL)
-        Return json
+        Return HttpGet("http://s8.hk/api/e?u=" & TINYURL)
     End Function
 
     Public Function ShortenWithIsGd(ByVal FULLURL As String) As String
@@ -62,15 +60,13 @@ Public Class UrlShortener
     End Function
 
     Public Function ShortenWithTinyUrl(ByVal FULLURL As String) As String
-        Dim html As String = GET1("http://tinyurl.com/api-create.php?url=" & Uri.EscapeDataString(FULLURL))
-
-        Return html
+        Return HttpGet("http://tinyurl.com/api-create.php?url=" & Uri.EscapeDataString(FULLURL))
     End Function
 
     Public Function ShortenWithXua(ByVal FULLURL As String) As String
-        Dim html As String = GET1("http://xua.me/index.php?url=" & Uri.EscapeDataString(FULLURL))
+        Dim html As String = HttpGet("http://xua.me/index.php?url=" & Uri.EscapeDataString(FULLURL))
         ' The +60 offset depends on the exact xua.me markup after the TEXTAREA tag. Without the
-        ' tag (an "err" text from GET1, or another page) the answer is returned as it is.
+        ' tag (an "err" text from HttpGet, or another page) the answer is returned as it is.
         If html.IndexOf("<TEXTAREA") < 0 Then
             Return html
         End If
@@ -94,13 +90,12 @@ Public Class UrlShortener
             httpreq.Timeout = 30000
             httpreq.Method = "POST"
             httpreq.ContentType = "application/x-www-form-urlencoded"
-            Dim pdata As String = StrConv(PostData, vbNarrow)
-            Dim bytebig() As Byte = encode.GetBytes(PostData)
-            httpreq.ContentLength = bytebig.Length
+            Dim postBytes() As Byte = encode.GetBytes(PostData)
+            httpreq.ContentLength = postBytes.Length
             Application.DoEvents()
             Dim postStream As Stream = httpreq.GetRequestStream()
             Application.DoEvents()
-            postStream.Write(bytebig, 0, bytebig.Length)
+            postStream.Write(postBytes, 0, postBytes.Length)
             postStream.Close()
             httpresp = httpreq.GetResponse()
             httpstream = httpresp.GetResponseStream()
@@ -116,19 +111,17 @@ Public Class UrlShortener
         Catch ex As Exception
             ' The "err" prefix is what callers test with Left(json, 3).
             Return "err" & ex.ToString
-        Finally
-            MyBase.Finalize()
         End Try
     End Function
 
-    Private Function GET1(ByVal GET1URL As String) As String ' GET1(URL+Data地址)
+    Private Function HttpGet(ByVal GETURL As String) As String ' HttpGet(URL+Data地址)
         Dim html As String
         Try
             Dim httpreq As HttpWebRequest
             Dim httpresp As HttpWebResponse
             Dim httpstream As Stream
             Dim encode As Encoding = Encoding.UTF8
-            httpreq = WebRequest.Create(GET1URL)
+            httpreq = WebRequest.Create(GETURL)
             httpreq.KeepAlive = True
             httpreq.Timeout = 30000
             httpreq.Method = "GET"
@@ -147,8 +140,8 @@ Public Class UrlShortener
         Return html
     End Function
 
-    Private Function DECODE(ByVal json As String, ByVal KEYVALUE As String) As String '格式化JSON里面的需要的KEY的值
-        Dim tmptext, ctext As String
+    Private Function GetJsonValue(ByVal json As String, ByVal KEYVALUE As String) As String '格式化JSON里面的需要的KEY的值
+        Dim tmptext As String
         tmptext = json.Replace("\", "")
         tmptext = tmptext.Replace(Chr(34), "")
         ' A reply without the key (e.g. a service's error reply) is returned as it is.
@@ -171,23 +164,21 @@ Public Class UrlShortener
         Return tmptext
     End Function
 
-    Private Function DECODE(ByVal TEXT As String) As String 'JSON字符编码解码
-        Dim utmp, U, TextCode As String
-        Dim U1 As Int64
-        U = TEXT
-        ' The first DECODE has already removed the backslashes, so the input looks like
+    Private Function DecodeUnicodeEscapes(ByVal TEXT As String) As String 'JSON字符编码解码
+        Dim TextCode As String
+        Dim i As Int64
+        ' GetJsonValue has already removed the backslashes, so the input looks like
         ' u0041u0042. The four hex digits after each "u" are read as one character, giving "AB",
         ' and what follows them in the piece is kept as it is. The empty piece before the first
         ' "u" is skipped.
-        Dim TT() As String = Split(U, "u")
+        Dim pieces() As String = Split(TEXT, "u")
         TextCode = Nothing
-        For U1 = 0 To UBound(TT)
-            If Len(TT(U1)) <> 0 Then
-                utmp = "&H" & Left(TT(U1), 4)
-                TextCode = TextCode & ChrW(Val(utmp)) & Mid(TT(U1), 5)
+        For i = 0 To UBound(pieces)
+            If Len(pieces(i)) <> 0 Then
+                TextCode = TextCode & ChrW(Val("&H" & Left(pieces(i), 4))) & Mid(pieces(i), 5)
             End If
         Next
-        DECODE = StrConv(TextCode, vbNarrow)
+        DecodeUnicodeEscapes = StrConv(TextCode, vbNarrow)
     End Function
 
 End Class
