@@ -23,7 +23,7 @@ Partial Class MainForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
-        Me.lb_1 = New System.Windows.Forms.Label
+        Me.OriginalUrlLabel = New System.Windows.Forms.Label
         Me.ShortenButton = New System.Windows.Forms.Button
         Me.OriginalUrlBox = New System.Windows.Forms.TextBox
         Me.BaiduUrlBox = New System.Windows.Forms.TextBox
@@ -36,7 +36,7 @@ Partial Class MainForm
         Me.tb_xuanme = New System.Windows.Forms.TextBox
         Me.StatusBar = New System.Windows.Forms.StatusStrip
         Me.tssl_status = New System.Windows.Forms.ToolStripStatusLabel
-        Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.AuthorLinkLabel = New System.Windows.Forms.ToolStripStatusLabel
         Me.GoogleCheckBox = New System.Windows.Forms.CheckBox
         Me.cb_isgd = New System.Windows.Forms.CheckBox
         Me.TinyUrlCheckBox = New System.Windows.Forms.CheckBox
@@ -53,14 +53,14 @@ Partial Class MainForm
         CType(Me.HeaderPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'lb_1
+        'OriginalUrlLabel
         '
-        Me.lb_1.AutoSize = True
-        Me.lb_1.Location = New System.Drawing.Point(9, 86)
-        Me.lb_1.Name = "lb_1"
-        Me.lb_1.Size = New System.Drawing.Size(56, 17)
-        Me.lb_1.TabIndex = 0
-        Me.lb_1.Text = "原始地址"
+        Me.OriginalUrlLabel.AutoSize = True
+        Me.OriginalUrlLabel.Location = New System.Drawing.Point(9, 86)
+        Me.OriginalUrlLabel.Name = "lb_1"
+        Me.OriginalUrlLabel.Size = New System.Drawing.Size(56, 17)
+        Me.OriginalUrlLabel.TabIndex = 0
+        Me.OriginalUrlLabel.Text = "原始地址"
         '
         'ShortenButton
         '
@@ -155,7 +155,7 @@ Partial Class MainForm
         '
         'StatusBar
         '
-        Me.StatusBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tssl_status, Me.ToolStripStatusLabel1})
+        Me.StatusBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tssl_status, Me.AuthorLinkLabel})
         Me.StatusBar.Location = New System.Drawing.Point(0, 292)
         Me.StatusBar.Name = "StatusStrip1"
         Me.StatusBar.Size = New System.Drawing.Size(552, 22)
@@ -168,16 +168,16 @@ Partial Class MainForm
         Me.tssl_status.Name = "tssl_status"
         Me.tssl_status.Size = New System.Drawing.Size(0, 17)
         '
-        'ToolStripStatusLabel1
+        'AuthorLinkLabel
         '
-        Me.ToolStripStatusLabel1.IsLink = True
-        Me.ToolStripStatusLabel1.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
-        Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
-        Me.ToolStripStatusLabel1.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(537, 17)
-        Me.ToolStripStatusLabel1.Spring = True
-        Me.ToolStripStatusLabel1.Text = "http://blog.example/author"
-        Me.ToolStripStatusLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.AuthorLinkLabel.IsLink = True
+        Me.AuthorLinkLabel.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
+        Me.AuthorLinkLabel.Name = "ToolStripStatusLabel1"
+        Me.AuthorLinkLabel.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.AuthorLinkLabel.Size = New System.Drawing.Size(537, 17)
+        Me.AuthorLinkLabel.Spring = True
+        Me.AuthorLinkLabel.Text = "http://blog.example/author"
+        Me.AuthorLinkLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'GoogleCheckBox
         '
@@ -321,7 +321,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.S8UrlBox)
         Me.Controls.Add(Me.OriginalUrlBox)
         Me.Controls.Add(Me.ShortenButton)
-        Me.Controls.Add(Me.lb_1)
+        Me.Controls.Add(Me.OriginalUrlLabel)
         Me.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
@@ -338,7 +338,7 @@ Partial Class MainForm
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents lb_1 As System.Windows.Forms.Label
+    Friend WithEvents OriginalUrlLabel As System.Windows.Forms.Label
     Friend WithEvents ShortenButton As System.Windows.Forms.Button
     Friend WithEvents OriginalUrlBox As System.Windows.Forms.TextBox
     Friend WithEvents BaiduUrlBox As System.Windows.Forms.TextBox
@@ -361,7 +361,7 @@ Partial Class MainForm
     Friend WithEvents UncheckAllButton As System.Windows.Forms.Button
     Friend WithEvents HideStatusTimer As System.Windows.Forms.Timer
     Friend WithEvents HeaderPictureBox As System.Windows.Forms.PictureBox
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents AuthorLinkLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents TrayIcon As System.Windows.Forms.NotifyIcon
     Friend WithEvents cb_topmost As System.Windows.Forms.CheckBox
 

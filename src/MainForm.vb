@@ -17,12 +17,12 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btn_tiny_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortenButton.Click
+    Private Sub ShortenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortenButton.Click
         '开始变短
         tssl_status.ForeColor = Color.Blue
         ' Each checked service overwrites this label, so only the last one's message stays
         ' visible. An empty label at the end means no box was checked.
-        tssl_status.Text() = ""
+        tssl_status.Text = ""
         ' The services are called one after another on the UI thread, so the form stays
         ' unresponsive until every checked call has returned.
         If GoogleCheckBox.Checked Then
@@ -63,9 +63,9 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btn_reduction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreButton.Click
+    Private Sub RestoreButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreButton.Click
         '如果是还原，则后面的地址用来当做状态变量
-        Dim tmp As String = OriginalUrlBox.Text
+        Dim shortUrl As String = OriginalUrlBox.Text
         ' All result boxes are cleared so results from an earlier shortening don't sit beside the
         ' restored address.
         tb_google.Text = ""
@@ -75,14 +75,14 @@ Public Class MainForm
         tb_tinyurl.Text = ""
         XuameUrlBox.Text = ""
         '几个已开放还原的地址
-        If (tmp.IndexOf("dwz.cn") >= 0) Then
-            ' tmp keeps the short link from before OriginalUrlBox is overwritten, so it can be
+        If (shortUrl.IndexOf("dwz.cn") >= 0) Then
+            ' shortUrl keeps the short link from before OriginalUrlBox is overwritten, so it can be
             ' moved into its own result box below.
             OriginalUrlBox.Text = shortener.ExpandDwzUrl(OriginalUrlBox.Text)
-            BaiduUrlBox.Text = tmp
-        ElseIf (tmp.IndexOf("s8.hk") >= 0) Then
+            BaiduUrlBox.Text = shortUrl
+        ElseIf (shortUrl.IndexOf("s8.hk") >= 0) Then
             OriginalUrlBox.Text = shortener.ExpandWithS8Hk(OriginalUrlBox.Text)
-            S8UrlBox.Text = tmp
+            S8UrlBox.Text = shortUrl
         Else
             tssl_status.ForeColor = Color.Red
             tssl_status.Text = "对不起，暂未支持此网址还原功能"
@@ -96,7 +96,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' A tray icon without an Icon is not displayed, so it borrows the form's icon before it is
         ' ever shown.
         TrayIcon.Icon = Me.Icon
@@ -108,7 +108,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         Dim G As Graphics = e.Graphics
         G.SmoothingMode = SmoothingMode.HighQuality
         ' The bracket is placed by hand just right of BaiduUrlBox and S8UrlBox, whose right edge
@@ -127,11 +127,10 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tb_google_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_google.MouseClick
+    Private Sub tb_google_MouseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_google.MouseClick
         If tb_google.Text <> "" Then
-            Dim s As String = tb_google.Text
             tb_google.SelectAll()
-            Call c_CLP(s)
+            Call CopyToClipboard(tb_google.Text)
         End If
     End Sub
 
@@ -141,11 +140,10 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tb_baidu_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BaiduUrlBox.MouseClick
+    Private Sub BaiduUrlBox_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BaiduUrlBox.MouseClick
         If BaiduUrlBox.Text <> "" Then
-            Dim s As String = BaiduUrlBox.Text
             BaiduUrlBox.SelectAll()
-            Call c_CLP(s)
+            Call CopyToClipboard(BaiduUrlBox.Text)
         End If
     End Sub
 
@@ -157,9 +155,8 @@ Public Class MainForm
     ''' <remarks></remarks>
     Private Sub tb_isgd_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tb_isgd.MouseClick
         If tb_isgd.Text <> "" Then
-            Dim s As String = tb_isgd.Text
             tb_isgd.SelectAll()
-            Call c_CLP(s)
+            Call CopyToClipboard(tb_isgd.Text)
         End If
     End Sub
 
@@ -169,11 +166,10 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tb_s8_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles S8UrlBox.MouseClick
+    Private Sub S8UrlBox_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles S8UrlBox.MouseClick
         If S8UrlBox.Text <> "" Then
-            Dim s As String = S8UrlBox.Text
             S8UrlBox.SelectAll()
-            Call c_CLP(s)
+            Call CopyToClipboard(S8UrlBox.Text)
         End If
     End Sub
 
@@ -183,11 +179,10 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tb_tiny_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tb_tinyurl.MouseClick
+    Private Sub tb_tinyurl_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tb_tinyurl.MouseClick
         If tb_tinyurl.Text <> "" Then
-            Dim s As String = tb_tinyurl.Text
             tb_tinyurl.SelectAll()
-            Call c_CLP(s)
+            Call CopyToClipboard(tb_tinyurl.Text)
         End If
     End Sub
 
@@ -197,11 +192,10 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tb_xuame_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles XuameUrlBox.MouseClick
+    Private Sub XuameUrlBox_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles XuameUrlBox.MouseClick
         If XuameUrlBox.Text <> "" Then
-            Dim s As String = XuameUrlBox.Text
             XuameUrlBox.SelectAll()
-            Call c_CLP(s)
+            Call CopyToClipboard(XuameUrlBox.Text)
         End If
     End Sub
 
@@ -211,7 +205,7 @@ Public Class MainForm
     ''' </summary>
     ''' <param name="s"></param>
     ''' <remarks></remarks>
-    Private Sub c_CLP(ByVal s As String)
+    Private Sub CopyToClipboard(ByVal s As String)
         Try
             ' The clipboard can be held open by another process, and these calls then throw. That
             ' is why failure is only reported in the status bar.
@@ -232,7 +226,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btn_CheckAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllButton.Click
+    Private Sub CheckAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllButton.Click
         BaiduCheckBox.Checked = True
         GoogleCheckBox.Checked = True
         cb_isgd.Checked = True
@@ -247,7 +241,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btn_UnCheckAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UncheckAllButton.Click
+    Private Sub UncheckAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UncheckAllButton.Click
         BaiduCheckBox.Checked = False
         GoogleCheckBox.Checked = False
         cb_isgd.Checked = False
@@ -274,7 +268,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideStatusTimer.Tick
+    Private Sub HideStatusTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideStatusTimer.Tick
         tssl_status.Text = ""
         ' This must come after the clear above: clearing the text re-enables the timer through
         ' TextChanged, and this line turns it back off.
@@ -287,7 +281,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ToolStripStatusLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1.Click
+    Private Sub AuthorLinkLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AuthorLinkLabel.Click
         System.Diagnostics.Process.Start("http://blog.example/author")
     End Sub
 
@@ -297,7 +291,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' On minimize the window leaves the taskbar, and the tray icon becomes the only way back.
         If Me.WindowState = FormWindowState.Minimized Then
             Me.Visible = False
@@ -312,7 +306,7 @@ Public Class MainForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub NotifyIcon1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
+    Private Sub TrayIcon_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
         Me.Visible = True
         Me.ShowInTaskbar = True
         ' Setting Normal raises Resize again, but the minimized check there no longer matches, so
